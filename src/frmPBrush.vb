@@ -97,6 +97,7 @@ Public Class frmPBrush
         optTool(PenType.AirBrush) = optTool7
         optTool(PenType.Spray) = optTool8
         optTool(PenType.Pipe) = optTool9
+        optTool(PenType.Eraser) = optTool10
 
         optPenSize(PenSize.Thin) = optPenSize1
         optPenSize(PenSize.Normal) = optPenSize2
@@ -214,7 +215,7 @@ Public Class frmPBrush
 
     ''' <summary>
     ''' PenSize must be 0 to 2. For the eraser, only the current texture's eraser gets the sizes, so
-    ''' EraserDown sets them again on every stroke.
+    ''' EraserDown, and PenDown for the Eraser tool, set them again on every stroke.
     ''' </summary>
     Private Sub SetPenSize(ByRef PType As Short, ByRef PenSize As Short)
 
@@ -253,11 +254,12 @@ Public Class frmPBrush
 
         On Error Resume Next
 
-        ' The HDC must be released before grDrawing is used again. The picture comes from the kept
-        ' bitmap, because strokes go to both the window and that bitmap.
-        hdc = grDrawing.GetHdc()
-        RepaintBitmapCtl.Repaint(hdc.ToInt32)
-        grDrawing.ReleaseHdc(hdc)
+        ' The picture comes from the kept bitmap, because strokes go to both the window and that
+        ' bitmap. It is drawn through the Paint event's own Graphics, which the picture box copies
+        ' onto the window afterwards, and that HDC is released before the event ends.
+        hdc = eventArgs.Graphics.GetHdc()
+        RepaintBitmapCtl.Repaint(hdc)
+        eventArgs.Graphics.ReleaseHdc(hdc)
 
     End Sub
 
@@ -398,7 +400,7 @@ Public Class frmPBrush
                 hdc = grDrawing.GetHdc()
                 ' This fills the whole bitmap and the window with the new texture, which clears
                 ' the picture.
-                PEraserCtl(CurEraser).FillRect(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, 0, 0, RepaintBitmapCtl.BitmapWidth, RepaintBitmapCtl.BitmapHeight)
+                PEraserCtl(CurEraser).FillRect(hdc, RepaintBitmapCtl.BitmapDC, 0, 0, RepaintBitmapCtl.BitmapWidth, RepaintBitmapCtl.BitmapHeight)
                 grDrawing.ReleaseHdc(hdc)
             End If
             TabletCtl.EnableEvents(-1)
@@ -418,7 +420,7 @@ Public Class frmPBrush
         SetPenSize(PenType.Eraser, CurPenSize)
 
         hdc = grDrawing.GetHdc()
-        PEraserCtl(CurEraser).PointTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
+        PEraserCtl(CurEraser).PointTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
         grDrawing.ReleaseHdc(hdc)
         bDrawing = True
 
@@ -448,12 +450,13 @@ Public Class frmPBrush
         hdc = grDrawing.GetHdc()
         ' The eraser end of the pen, or the Eraser tool, erases with the current texture's eraser.
         If (bEraser = True) Or (CurPen = PenType.Eraser) Then
-            PEraserCtl(CurEraser).PointTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
+            SetPenSize(PenType.Eraser, CurPenSize)
+            PEraserCtl(CurEraser).PointTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
         Else
             If CurPen = PenType.Spray Then
-                PBrushCtl(CurPen).SprayTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
+                PBrushCtl(CurPen).SprayTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
             Else
-                PBrushCtl(CurPen).PointTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
+                PBrushCtl(CurPen).PointTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, 0)
             End If
         End If
         grDrawing.ReleaseHdc(hdc)
@@ -476,16 +479,16 @@ Public Class frmPBrush
         ' A high bit set only by EraserUp sends the segment to the eraser. Bit 1 is the tip state
         ' and sends it to the current tool. The nonzero result of And is read as True.
         If (eventArgs.bfSw And Int32.MinValue) Then
-            PEraserCtl(CurEraser).LineTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
+            PEraserCtl(CurEraser).LineTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
         ElseIf (eventArgs.bfSw And 1) Then
             If bEraser = True Or CurPen = PenType.Eraser Then
-                PEraserCtl(CurEraser).LineTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
+                PEraserCtl(CurEraser).LineTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
             Else
                 If CurPen = PenType.Spray Then
                     ' Spray strokes use the spray calls instead of PointTo and LineTo.
-                    PBrushCtl(CurPen).SprayLineTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
+                    PBrushCtl(CurPen).SprayLineTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
                 Else
-                    PBrushCtl(CurPen).LineTo(hdc.ToInt32, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
+                    PBrushCtl(CurPen).LineTo(hdc, RepaintBitmapCtl.BitmapDC, eventArgs.x, eventArgs.y, eventArgs.p, TabletCtl.QueuePackets, 0)
                 End If
             End If
         End If
