@@ -131,7 +131,7 @@ Public Class frmPBrush
         ' Pen kinds OilyInkPen to AirBrush (0 to 6) are passed as the brush kind. Spray and Pipe
         ' use the OilyInkPen kind, then get a spray type or bitmaps.
         For i = PenType.OilyInkPen To PenType.AirBrush
-            PBrushCtl(i).Initialize(i, 0, False)
+            PBrushCtl(i).Initialize(i, EraserType.WhitePaper, False)
             PBrushCtl(i).SetAntiAlias(True)
             PBrushCtl(i).SetInputOverSamplingRatio(OS_RATIO)
             PBrushCtl(i).SetInterpolationMethod(WITPBRUSH5Lib.tINTERPOLATIONMETHOD.INTERPOLATIONMETHOD_SPLINE)
@@ -384,7 +384,7 @@ Public Class frmPBrush
             ' Every brush is initialized again with the new texture index. The spray type and pipe
             ' bitmaps are set again afterwards, as at load.
             CurEraser = index
-            For i = 0 To PenType.AirBrush
+            For i = PenType.OilyInkPen To PenType.AirBrush
                 PBrushCtl(i).Initialize(i, index, True)
             Next
             PBrushCtl(PenType.Spray).Initialize(PenType.OilyInkPen, index, True)
