@@ -1,5 +1,5 @@
 ''' <summary>
-''' Each job of the paint window, through frmPBrush as the program opens it: the mouse on picDrawing is
+''' What the paint window does, through frmPBrush as the program opens it: the mouse on picDrawing is
 ''' the pen (the tablet stand-in turns its events into pen events), and the picture is read back
 ''' through picDrawing.DrawToBitmap, which paints it from the kept bitmap.
 ''' </summary>
